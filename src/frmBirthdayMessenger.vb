@@ -17,12 +17,12 @@ Public Class frmBirthdayMessenger
     ''' Write_Data reorders this list, so the positions held in indexList hold only until the next
     ''' save.
     ''' </summary>
-    Public birthdays As List(Of BirthdayInfo)
+    Public birthdays As New List(Of BirthdayInfo)
     ''' <summary>
     ''' The last entry is always -1, the "Neuer Eintrag" row. Every other entry is a position in
     ''' birthdays, so it must be shifted or removed whenever birthdays changes.
     ''' </summary>
-    Dim indexList As List(Of Integer) 'Liste die die indizes im ListBox zurordet, um Änderungen an dem ListBox Index zu verfolgen
+    Dim indexList As New List(Of Integer) 'Liste die die indizes im ListBox zurordet, um Änderungen an dem ListBox Index zu verfolgen
     Dim oldDate As Date
     Dim ignoreChanges As Boolean 'True, wenn die nächste Änderung ignoriert werden soll.
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click

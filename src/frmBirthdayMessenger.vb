@@ -14,8 +14,8 @@ Public Class frmBirthdayMessenger
     End Structure
 
     ''' <summary>
-    ''' Write_Data reorders this list, so the positions held in indexList hold only until the next
-    ''' save.
+    ''' Write_Data reorders this list and then rebuilds the list for the selected day, so the
+    ''' positions held in indexList follow it.
     ''' </summary>
     Public birthdays As New List(Of BirthdayInfo)
     ''' <summary>
@@ -144,7 +144,10 @@ Public Class frmBirthdayMessenger
     Sub Write_Data()
         Dim dataChunk As String = ""
         Dim filePath As String = Application.StartupPath + "\geburtstage.txt"
+        Dim selectedRow As Integer = lstNames.SelectedIndex
         Sort_Birthdays()
+        calView_DateChanged(Me, New DateRangeEventArgs(calView.SelectionRange.Start, calView.SelectionRange.End))
+        lstNames.SelectedIndex = selectedRow
         For i As Integer = 0 To birthdays.Count - 1
             ' Writes the same layout Read_Data parses. The date is written and read back as text
             ' in the current culture, so the file reads back under the same culture settings.

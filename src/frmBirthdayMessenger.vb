@@ -295,9 +295,9 @@ Public Class frmBirthdayMessenger
     End Sub
 
     Private Function Print_Birthday(ByVal index As Integer) As String
-        ' Month comes before day here, for example 3.15. for 15 March.
+        ' Day comes before month, for example 15.3. for 15 March.
         Return birthdays.Item(index).preName & " " & birthdays.Item(index).name & " hat am " _
-        & birthdays.Item(index).birthDay.Month & "." & birthdays.Item(index).birthDay.Day & ". Geburtstag."
+        & birthdays.Item(index).birthDay.Day & "." & birthdays.Item(index).birthDay.Month & ". Geburtstag."
     End Function
 
 

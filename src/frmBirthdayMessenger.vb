@@ -26,7 +26,7 @@ Public Class frmBirthdayMessenger
     Dim oldDate As Date
     Dim ignoreChanges As Boolean 'True, wenn die nächste Änderung ignoriert werden soll.
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
-        End
+        Me.Close()
     End Sub
 
     Private Sub OptionenToolStripMenuItem_DropDownOpening(sender As Object, e As System.EventArgs) Handles OptionenToolStripMenuItem.DropDownOpening

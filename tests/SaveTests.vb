@@ -18,7 +18,7 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Sub ClosingSavesAndTheNextStartReadsItBackSkippingABrokenRecord()
+    Sub QuittingSavesAndTheNextStartReadsItBackSkippingABrokenRecord()
         WriteData(Record(New Date(1990, 8, 15), "Anna", "Alt", "a|b"), "kein Datum|X|Y|Z" & vbCrLf,
                   Record(New Date(2001, 2, 1), "Bert", "Berg", ""))
         Dim before As List(Of frmBirthdayMessenger.BirthdayInfo)
@@ -27,7 +27,8 @@ Public Class SaveTests
             form.calView.SetDate(New Date(Today.Year, 5, 5))
             form.txtPreName.Text = "Carl"
             before = form.birthdays.ToList()
-            form.Close()
+            form.BeendenToolStripMenuItem.PerformClick()
+            Assert.True(form.IsDisposed)
         End Using
         Using form = OpenForm()
             Assert.Equal(before.OrderBy(Function(b) b.birthDay.Month), form.birthdays)

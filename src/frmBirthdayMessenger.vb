@@ -249,16 +249,16 @@ Public Class frmBirthdayMessenger
         Dim consoleString As String = ""
         For birthDayIndex As Integer = 0 To birthdays.Count - 1
             ' 2000 is a leap year, so a birthday on 29 February can still be built as a date.
-            Dim NullMonat As Integer = 2000
-            Dim date1 As Date = New Date(NullMonat, Today.Month, Today.Day)
-            Dim date2 As Date = New Date(NullMonat, Today.Month, Today.Day)
-            date2 = date2.AddDays(-7)
-            Dim datum As New Date(NullMonat, birthdays.Item(birthDayIndex).birthDay.Month, birthdays.Item(birthDayIndex).birthDay.Day)
+            Dim Schaltjahr As Integer = 2000
+            Dim toDate As Date = New Date(Schaltjahr, Today.Month, Today.Day)
+            Dim fromDate As Date = New Date(Schaltjahr, Today.Month, Today.Day)
+            fromDate = fromDate.AddDays(-7)
+            Dim datum As New Date(Schaltjahr, birthdays.Item(birthDayIndex).birthDay.Month, birthdays.Item(birthDayIndex).birthDay.Day)
 
             ' The second test catches windows that span New Year. Today 3 Jan gives 27 Dec 1999 to
             ' 3 Jan 2000. A birthday on 30 Dec becomes 30 Dec 2000, which misses, but its
             ' AddYears(-1), 30 Dec 1999, lies inside. Both ends are inclusive.
-            If date2 <= datum And datum <= date1 Or date2 <= datum.AddYears(-1) And datum.AddYears(-1) <= date1 Then
+            If fromDate <= datum And datum <= toDate Or fromDate <= datum.AddYears(-1) And datum.AddYears(-1) <= toDate Then
                 consoleString = consoleString & Print_Birthday(birthDayIndex) & vbNewLine
             End If
         Next
@@ -274,16 +274,16 @@ Public Class frmBirthdayMessenger
     ByVal e As System.EventArgs) Handles Nächste2WochenToolStripMenuItem.Click
         Dim consoleString As String = ""
         For birthDayIndex As Integer = 0 To birthdays.Count - 1
-            Dim NullMonat As Integer = 2000
-            Dim date1 As Date = New Date(NullMonat, Today.Month, Today.Day)
-            Dim date2 As Date = New Date(NullMonat, Today.Month, Today.Day)
-            date2 = date2.AddDays(14)
-            Dim datum As New Date(NullMonat, birthdays.Item(birthDayIndex).birthDay.Month, birthdays.Item(birthDayIndex).birthDay.Day)
+            Dim Schaltjahr As Integer = 2000
+            Dim fromDate As Date = New Date(Schaltjahr, Today.Month, Today.Day)
+            Dim toDate As Date = New Date(Schaltjahr, Today.Month, Today.Day)
+            toDate = toDate.AddDays(14)
+            Dim datum As New Date(Schaltjahr, birthdays.Item(birthDayIndex).birthDay.Month, birthdays.Item(birthDayIndex).birthDay.Day)
 
             ' The second test catches windows that span New Year. Today 25 Dec gives 25 Dec 2000
             ' to 8 Jan 2001. A birthday on 2 Jan becomes 2 Jan 2000, which misses, but its
             ' AddYears(1), 2 Jan 2001, lies inside. Both ends are inclusive.
-            If date2 >= datum And datum >= date1 Or date2 >= datum.AddYears(1) And datum.AddYears(1) >= date1 Then
+            If toDate >= datum And datum >= fromDate Or toDate >= datum.AddYears(1) And datum.AddYears(1) >= fromDate Then
                 consoleString = consoleString & Print_Birthday(birthDayIndex) & vbNewLine
             End If
         Next

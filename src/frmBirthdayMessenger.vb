@@ -236,7 +236,7 @@ Public Class frmBirthdayMessenger
     Private Function Check_Birthday_Today() As Boolean
         Dim BirthdayFound As Boolean = False
         For BirthdayNr As Integer = 0 To birthdays.Count - 1
-            If birthdays.Item(BirthdayNr).birthDay.Month = Today.Date.Month And birthdays.Item(BirthdayNr).birthDay.Day = Today.Date.Day Then
+            If birthdays.Item(BirthdayNr).birthDay.Month = Today.Month And birthdays.Item(BirthdayNr).birthDay.Day = Today.Day Then
                 MsgBox("Heute hat " & birthdays.Item(BirthdayNr).preName & " " & birthdays.Item(BirthdayNr).name & " Geburtstag.", MsgBoxStyle.Information, "Geburtstag heute")
                 BirthdayFound = True
             End If
